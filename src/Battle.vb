@@ -12,6 +12,30 @@ Partial Public Class Battle
 
     Private click_x, click_y As Integer
 
+    Public Sub New(ByVal party As Party, ByVal drawing As Drawing)
+        Dim i As Integer
+        partys = party
+        drawings = drawing
+        ReDim sp_count(9), sp_count_OK_sub(9), chara(9)
+        For i = 0 To 4
+            chara(i) = party(i)
+            chara(i + 5) = party.enemy_state(i)
+        Next
+        party_act = New Party_Action
+        enemy_act = New Enemy_Action
+    End Sub
+
+    ''' <summary>
+    ''' Chooses the next turn; enemies act at once until a party member has the turn.
+    ''' </summary>
+    Public Sub turn_start()
+        turn_WHO()
+        While turn_chara > 4
+            enemy_act.enemy_action(chara(turn_chara), partys, drawings)
+            turn_WHO()
+        End While
+    End Sub
+
     ''' <summary>
     ''' Picks the next actor from ten speed counters, ranked by who passes 5000.
     ''' </summary>
@@ -74,6 +98,14 @@ Partial Public Class Battle
             battle_action(turn_chara)
         End If
 
+    End Sub
+
+    Private Sub battle_action(ByVal n As Integer)
+        ' Cells outside the grid and cells already taken are no move.
+        If click_x > 15 Or click_y > 15 Then Exit Sub
+        If drawings(click_x, click_y).actor_on Or drawings(click_x, click_y).enemy_on Then Exit Sub
+        party_act.party_action(chara(n), drawings, click_x, click_y)
+        turn_start()
     End Sub
 
 End Class

@@ -20,12 +20,24 @@ Public Class Drawing
         Next
 
         tipstate(8, 5).actor_on = True
+        For i = 0 To 4
+            tipstate(party(i).p_x, party(i).p_y).actor_on = True
+            tipstate(party.enemy_state(i).p_x, party.enemy_state(i).p_y).enemy_on = True
+        Next
 
     End Sub
 
     '描画処理
-    Public Sub battle_drawing()
-
+    Public Sub Draw_Graphics(ByVal g As Graphics)
+        Dim i, j As Integer
+        ' 16 by 16 cells of 40 pixels, as Battle.click_point counts them.
+        For i = 0 To 15
+            For j = 0 To 15
+                If tipstate(i, j).actor_on Then g.FillRectangle(Brushes.Blue, i * 40, j * 40, 40, 40)
+                If tipstate(i, j).enemy_on Then g.FillRectangle(Brushes.Red, i * 40, j * 40, 40, 40)
+                g.DrawRectangle(Pens.Gray, i * 40, j * 40, 40, 40)
+            Next
+        Next
     End Sub
 
     ''' <summary>

@@ -24,6 +24,11 @@ Partial Public Class Form1
 
 #End Region
 
+    Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+        ' The first turn is chosen; from then on a click can act.
+        battles.turn_start()
+    End Sub
+
     Private Sub PictureBox1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox1.Click
         ' Click carries no position, so the screen cursor is mapped to picture-box pixels.
         mouse_p = PictureBox1.PointToClient(Cursor.Position)

@@ -16,6 +16,15 @@ Public Class Party
         For i = 0 To 4
             party_member(i) = New Actor
             enemy(i) = New Actor
+            ' Starting values: party in column 8 from (8,5), enemies in column 2; speeds interleave.
+            party_member(i).Speed = 100 + 10 * i
+            party_member(i).move = 4
+            party_member(i).p_x = 8
+            party_member(i).p_y = 5 + 2 * i
+            enemy(i).Speed = 95 + 10 * i
+            enemy(i).move = 3
+            enemy(i).p_x = 2
+            enemy(i).p_y = 1 + 3 * i
         Next
 
     End Sub
