@@ -53,9 +53,9 @@ Partial Public Class Battle
 
         If sp_count_OK = True Then
             ' Adds each Speed to its counter until at least one counter reaches 5000.
-            While Not (turn_kettei)
+            While Not turn_kettei
                 For i = 0 To 9
-                    sp_count(i) += (chara(i).Speed)
+                    sp_count(i) += chara(i).Speed
                     If sp_count(i) >= 5000 Then
                         turn_kettei = True
                     End If
@@ -80,8 +80,8 @@ Partial Public Class Battle
     Public Function active_area_OK(ByVal x As Integer, ByVal y As Integer) As Boolean
         Dim a, b As Integer
         ' Manhattan distance: a unit at (3,4) reaches cell (5,5) in 2+1=3 steps.
-        a = Math.Abs((x) - chara(turn_chara).p_x)
-        b = Math.Abs((y) - chara(turn_chara).p_y)
+        a = Math.Abs(x - chara(turn_chara).p_x)
+        b = Math.Abs(y - chara(turn_chara).p_y)
         If (a + b) <= chara(turn_chara).move Then
             Return True
         Else
