@@ -94,7 +94,7 @@ Partial Public Class Battle
         click_x = x \ 40
         click_y = y \ 40
         ' Only indices 0 to 4 act on a click.
-        If turn_chara <= 4 = True And active_area_OK(click_x, click_y) Then
+        If turn_chara <= 4 And active_area_OK(click_x, click_y) Then
             battle_action(turn_chara)
         End If
 
